@@ -88,7 +88,6 @@ Public Class Form1
             strDataPath = Trim(Mid$(Trim(strDataPath), 14))
 
         Catch ex As Exception
-            Me.Visible = True
             Me.WindowState = FormWindowState.Normal
             NotifyIcon1.Dispose()
             MessageBox.Show("An Error Occurred Reading the C:\Password Queue\PasswordQueue.ini file: " & ex.Message, "C:\Password Queue\PasswordQueue.ini Error")

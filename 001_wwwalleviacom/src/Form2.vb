@@ -112,7 +112,7 @@ Public Class Form2
                     ' Setting this keeps Form2_Load from taking the lock and keeps FormClosing
                     ' from releasing the other user's lock.
                     blIsRecordLocked = True
-                    Me.Dispose()
+                    Me.Close()
                 End If
 
 
@@ -244,6 +244,7 @@ Public Class Form2
         Form1.fncRELoadListView()
 
         MessageBox.Show("The record has been saved, and this window will now close.", "Saved & Completed")
+        Me.Close()
         Me.Dispose()
     End Sub
 
