@@ -134,7 +134,7 @@ Public Module Harness
     ''' as the start command runs the programs, so that other copies see its name.
     ''' </summary>
     Public Function StartProcess(ByVal scenario As String) As Process
-        Dim tests As String = Assembly.GetCallingAssembly().Location
+        Dim tests As String = GetType(Harness).Assembly.Location
         Dim runner As String = Path.ChangeExtension(tests, Nothing)
         If Not File.Exists(runner) Then File.Copy(Process.GetCurrentProcess().MainModule.FileName, runner)
         Dim start As New ProcessStartInfo(runner, """" & tests & """ " & scenario) With {
