@@ -193,7 +193,7 @@ Public Module Harness
             Finally
                 RemoveHandler Application.ThreadException, AddressOf Unhandled
                 ' Mono leaves a form's NotifyIcon out of its components, so it is disposed here.
-                For Each form As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     For Each field As FieldInfo In form.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(member) member.FieldType Is GetType(NotifyIcon))
                         DirectCast(field.GetValue(form), NotifyIcon).Dispose()
                     Next
