@@ -20,10 +20,10 @@ Public Class Form2
         ' Read the record number and display the information in a label field for each record field,
         ' so when the user goes to update the record, the record info will be displayed on the screen so they'll know what they are working on.
         ' Form1 will already have passed the record number to this window via strRecNumber)
+        Dim conn As OleDb.OleDbConnection = Nothing
         Try
             Dim strDatabasePassword As String
             Dim strConnectionString As String
-            Dim conn As OleDb.OleDbConnection
             Dim cmdClients As OleDbCommand
             Dim drClients As OleDbDataReader
 
@@ -75,8 +75,11 @@ Public Class Form2
 
         Catch ex As Exception
             ' Any failure in the lock check, the connection or the read lands here and closes the
-            ' window without taking the lock.
+            ' window without taking the lock. Setting blIsRecordLocked keeps FormClosing from
+            ' releasing a lock that this window never took.
+            If conn IsNot Nothing Then conn.Close()
             MessageBox.Show("An Error Occurred Reading the database file. " & ex.Message, " You may not have the correct permission to the database path.")
+            blIsRecordLocked = True
             Me.Close()
         End Try
 
@@ -96,29 +99,31 @@ Public Class Form2
         strConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Form1.strDataPath & "\PasswordDB.mdb;Jet OLEDB:Database Password= '" & strDatabasePassword & "';" ' Access 97, 2000, 2003, & 2007
         conn = New OleDb.OleDbConnection(strConnectionString)
         conn.Open()
+        Try
+            cmdClients = New OleDb.OleDbCommand("SELECT ID, LockedByADUser FROM Requested WHERE ID = @ID", conn)
+            cmdClients.Parameters.Add("@ID", OleDb.OleDbType.Integer).Value = strRecNumber
+            drClients = cmdClients.ExecuteReader
 
-        cmdClients = New OleDb.OleDbCommand("SELECT ID, LockedByADUser FROM Requested WHERE ID = @ID", conn)
-        cmdClients.Parameters.Add("@ID", OleDb.OleDbType.Integer).Value = strRecNumber
-        drClients = cmdClients.ExecuteReader
+            Do While drClients.Read()
+                ' A DBNull field also gives "" through ToString, so both null and empty mean the
+                ' record is free.
+                If Len(drClients.Item("LockedByADUser").ToString) <> 0 Then
+                    'Display the Note to the user indicating this record is currently locked by another user.
 
-        Do While drClients.Read()
-            ' A DBNull field also gives "" through ToString, so both null and empty mean the
-            ' record is free.
-            If Len(drClients.Item("LockedByADUser").ToString) <> 0 Then
-                'Display the Note to the user indicating this record is currently locked by another user.
+                    If Environment.UserName <> drClients.Item("LockedByADUser").ToString Then
+                        MessageBox.Show("This Record is currently locked by Windows user (" & drClients.Item("LockedByADUser").ToString & ").", "Currently Locked Record - Please Wait")
+                        ' Setting this keeps Form2_Load from taking the lock and keeps FormClosing
+                        ' from releasing the other user's lock.
+                        blIsRecordLocked = True
+                        Me.Close()
+                    End If
 
-                If Environment.UserName <> drClients.Item("LockedByADUser").ToString Then
-                    MessageBox.Show("This Record is currently locked by Windows user (" & drClients.Item("LockedByADUser").ToString & ").", "Currently Locked Record - Please Wait")
-                    ' Setting this keeps Form2_Load from taking the lock and keeps FormClosing
-                    ' from releasing the other user's lock.
-                    blIsRecordLocked = True
-                    Me.Close()
+
                 End If
-
-
-            End If
-        Loop
-        conn.Close()
+            Loop
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Private Sub fncLockThisRecord()

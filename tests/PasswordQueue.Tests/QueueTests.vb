@@ -148,6 +148,11 @@ Public Class QueueTests
                        Assert.Equal({"Currently Locked Record - Please Wait: This Record is currently locked by Windows user (alice)."}, Messages)
                        Assert.False(MyProject.Forms.Form2.Visible)
                        Assert.Equal("alice", LockedBy(id))
+                       ' Nor is it released when the lock check cannot read the database, which is back by the close.
+                       File.Move(Database, Database & ".away")
+                       OpenFirstRow(form, Sub(window) File.Move(Database & ".away", Database))
+                       Assert.StartsWith(DatabaseError, Messages.Last())
+                       Assert.Equal("alice", LockedBy(id))
                    End Sub)
     End Sub
 
