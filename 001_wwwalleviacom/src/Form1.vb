@@ -225,8 +225,8 @@ Public Class Form1
 
     ''' <summary>
     ''' This runs every 6 seconds from Timer2 and from Reload List. Unlike the first load, it
-    ''' ignores errors. Because the list is cleared before the query, a failed read leaves the list
-    ''' empty until the next successful tick.
+    ''' ignores errors. Because the list is cleared only once the query has run, a failed read
+    ''' leaves the last list in place until the next successful tick.
     ''' </summary>
     Public Sub fncRELoadListView()
 
@@ -235,22 +235,23 @@ Public Class Form1
         'Load up list view for unfinished database records from database...
         '==========================================================================================
         '==========================================================================================
-        ListView1.Items.Clear()
         Dim int_count As Integer = 0
 
         Dim strNewDbPass As String = "DB_PASSWORD_PLACEHOLDER"
+        Dim oCon As OleDb.OleDbConnection = Nothing
         Try
             'Open RequestedPassword Database into Database1 ReadOnly ADO recordset 
             Dim sConString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + strDataPath + "\PasswordDB.mdb;Jet OLEDB:Database Password= '" + strNewDbPass + "';"
             Dim sSQL As String
 
-            Dim oCon As New OleDb.OleDbConnection(sConString)
+            oCon = New OleDb.OleDbConnection(sConString)
             oCon.Open()
 
             sSQL = "SELECT ID, FullName, UserName, PhoneNumber, Details, Completed, LockedByADUser FROM Requested WHERE Completed = 'NO' ORDER BY ID"
 
             Dim oCmd As New OleDb.OleDbCommand(sSQL, oCon)
             Dim oDR As OleDb.OleDbDataReader = oCmd.ExecuteReader()
+            ListView1.Items.Clear()
 
             While oDR.Read() = True
                 Dim lvwItem As New ListViewItem(oDR.Item("ID").ToString())
@@ -282,7 +283,7 @@ Public Class Form1
             '==========================================================================================
             '==========================================================================================
         Catch ex As Exception
-
+            If oCon IsNot Nothing Then oCon.Close()
 
         End Try  '==========================================================================================
         '==========================================================================================

@@ -12,6 +12,7 @@ Public Class Form3
 
 
         Dim passwrd As String = "YOUR_DB_PASSWORD"
+        Dim dbConnection As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
             ' Open the database connection
@@ -19,7 +20,7 @@ Public Class Form3
 
             ' The file is PasswordDB.mdb under Form1.strDataPath; a backslash is added here, so
             ' that path should not end with one.
-            Dim dbConnection As New System.Data.OleDb.OleDbConnection(strConn)
+            dbConnection = New System.Data.OleDb.OleDbConnection(strConn)
             dbConnection.Open()
 
             Dim dbCommand As New System.Data.OleDb.OleDbCommand("SELECT * FROM Requested ORDER BY ID DESC", dbConnection)
@@ -45,6 +46,7 @@ Public Class Form3
             Loop
             dbConnection.Close()
         Catch ex As Exception
+            If dbConnection IsNot Nothing Then dbConnection.Close()
             ' The second argument is the box caption, not part of the message.
             MessageBox.Show("An Error Occurred Reading the database file. " & ex.Message, " You may not have the correct permission to the database path.")
         End Try
