@@ -4,7 +4,7 @@ CREATE TABLE Requested (
     ID INTEGER PRIMARY KEY AUTOINCREMENT,
     FullName VARCHAR(100),
     UserName VARCHAR(50),
-    PhoneNumber VARCHAR(20),
+    PhoneNumber VARCHAR(30),
     Details VARCHAR(100),
     Completed VARCHAR(3),
     LockedByADUser VARCHAR(100),

@@ -131,7 +131,7 @@ Public Class Form1
             ' The last argument maps each parameter to the DataTable column of that name.
             da.InsertCommand.Parameters.Add("@FullName", OleDb.OleDbType.VarChar, 100, "FullName")
             da.InsertCommand.Parameters.Add("@UserName", OleDb.OleDbType.VarChar, 50, "UserName")
-            da.InsertCommand.Parameters.Add("@PhoneNumber", OleDb.OleDbType.VarChar, 20, "PhoneNumber")
+            da.InsertCommand.Parameters.Add("@PhoneNumber", OleDb.OleDbType.VarChar, 30, "PhoneNumber")
             da.InsertCommand.Parameters.Add("@Details", OleDb.OleDbType.VarChar, 100, "Details")
             da.InsertCommand.Parameters.Add("@Completed", OleDb.OleDbType.VarChar, 3, "Completed")
 
